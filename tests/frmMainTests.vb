@@ -1,4 +1,4 @@
-' The forms share one message loop and the camera tests one WIA_CAMERA: no test runs beside another.
+' The EmployeeIDType setting, WIA_CAMERA and the open forms are shared by the whole process: no test runs beside another.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class frmMainTests
