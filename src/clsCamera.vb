@@ -137,6 +137,7 @@ Public Class clsCamera
         Dim optKey As Microsoft.Win32.RegistryKey
         optKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{D2923B86-15F1-46FF-A19A-DE825F919576}\SupportedExtension\.jpg")
         clsid = CStr(optKey.GetValue("FormatGUID"))
+        optKey.Close()
         For Each extension As String In imageItem.Formats
             If extension = clsid Then
                 Dim imageFile As WIA.ImageFile = imageItem.Transfer(extension)
