@@ -133,14 +133,14 @@ Public Class clsCamera
         End Try
         ' The item's Formats list holds format GUID strings, so the FormatGUID registered for .jpg
         ' is read to compare against.
-        Dim clsid As String = ""
+        Dim jpegFormatID As String = ""
         Dim optKey As Microsoft.Win32.RegistryKey
         optKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{D2923B86-15F1-46FF-A19A-DE825F919576}\SupportedExtension\.jpg")
-        clsid = CStr(optKey.GetValue("FormatGUID"))
+        jpegFormatID = CStr(optKey.GetValue("FormatGUID"))
         optKey.Close()
-        For Each extension As String In imageItem.Formats
-            If extension = clsid Then
-                Dim imageFile As WIA.ImageFile = imageItem.Transfer(extension)
+        For Each formatID As String In imageItem.Formats
+            If formatID = jpegFormatID Then
+                Dim imageFile As WIA.ImageFile = imageItem.Transfer(formatID)
                 Dim Str As String = ""
                 Dim mycounter As Integer
                 mycounter = 1
