@@ -141,21 +141,21 @@ Public Class clsCamera
         For Each formatID As String In imageItem.Formats
             If formatID = jpegFormatID Then
                 Dim imageFile As WIA.ImageFile = imageItem.Transfer(formatID)
-                Dim Str As String = ""
+                Dim fileName As String = ""
                 Dim mycounter As Integer
                 mycounter = 1
-                Dim exitloop As Boolean
-                exitloop = True
+                Dim searching As Boolean
+                searching = True
                 ' Tries 1.jpg, 2.jpg and so on, saving to the first name not yet taken, so
                 ' existing pictures are never overwritten. With 1.jpg and 2.jpg present, the frame
                 ' goes to 3.jpg.
-                Do While exitloop
+                Do While searching
                     ' SavePath must end with a separator, since the counter and extension are
                     ' appended directly.
-                    Str = Me.SavePath & mycounter.ToString & ".jpg"
-                    If System.IO.File.Exists(Str) = False Then
-                        imageFile.SaveFile(Str)
-                        exitloop = False
+                    fileName = Me.SavePath & mycounter.ToString & ".jpg"
+                    If System.IO.File.Exists(fileName) = False Then
+                        imageFile.SaveFile(fileName)
+                        searching = False
                     End If
                     ' CameraMemoryStream is replaced on every pass and ends up holding the
                     ' transferred bytes.
